@@ -1,6 +1,12 @@
 Option Explicit On 
 Public Class cStrNet2de5Int
 
+    ' Chr maps codes above 127 through the ANSI code page, whose data .NET holds only once this
+    ' provider is registered.
+    Shared Sub New()
+        System.Text.Encoding.RegisterProvider(System.Text.CodePagesEncodingProvider.Instance)
+    End Sub
+
 #Region " Código Gerado pela Engenharia do Conhecimento "
 
 
