@@ -16,7 +16,6 @@ Public Class cStrNet2de5Int
     ''' </summary>
     Public Function Cod2de5Int(ByVal newValue As String) As String
         Dim n As Integer
-        Dim Str As String
         Dim StrOut As String
         Dim StrTempOut As String
 
