@@ -98,7 +98,7 @@ Public Class cStrNet2de5Int
         Dim nweight As Integer
         nweight = 3
         Dim nresult As Integer
-        nresult = "0"
+        nresult = 0
         For n = Len(StrTempOut) To 1 Step -1
             Str = Mid(StrTempOut, n, 1)
             nresult = nresult + CDbl(Str) * nweight
@@ -174,7 +174,7 @@ Public Class cStrNet2de5Int
         Dim nweight As Integer
         nweight = 2
         Dim nresult As Integer
-        nresult = "0"
+        nresult = 0
         For n = Len(StrTempOut) To 1 Step -1
             Str = Mid(StrTempOut, n, 1)
             nresult = nresult + CDbl(Str) * nweight
@@ -251,7 +251,7 @@ Public Class cStrNet2de5Int
         Dim nweight As Integer
         nweight = 2
         Dim nresult As Integer
-        nresult = "0"
+        nresult = 0
         For n = Len(StrTempOut) To 1 Step -1
             Str = Mid(StrTempOut, n, 1)
             nresult = nresult + CDbl(Str) * nweight
