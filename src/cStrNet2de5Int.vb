@@ -41,30 +41,30 @@ Public Class cStrNet2de5Int
         Dim endchar As String
         startchar = Chr(203) 'NOT CODE C
         endchar = Chr(201)   'NOT CODE C
-        Dim acreg As String
+        Dim pair As String
 
         ' Every two digits become one font character. The length was made even above, so no pair
         ' is cut short.
         For n = 1 To Len(StrTempOut) Step 2
-            acreg = Mid(StrTempOut, n, 2)
+            pair = Mid(StrTempOut, n, 2)
 
             Dim ad As Integer
             ad = 0
 
-            ' acreg is a string, so these tests compare it numerically and "01" equals 1. Pairs 00
+            ' pair is a string, so these tests compare it numerically and "01" equals 1. Pairs 00
             ' and 02 to 93 map straight to Chr(33) to Chr(126). The listed pairs are moved
             ' elsewhere: 01 gives 1+33+159 = Chr(193), and 99 gives 99+33+99 = Chr(231).
-            If acreg = 1 Then ad = 159
-            If acreg = 94 Then ad = 107
-            If acreg = 95 Then ad = 98
-            If acreg = 96 Then ad = 62
-            If acreg = 97 Then ad = 97
-            If acreg = 98 Then ad = 108
-            If acreg = 99 Then ad = 99
+            If pair = 1 Then ad = 159
+            If pair = 94 Then ad = 107
+            If pair = 95 Then ad = 98
+            If pair = 96 Then ad = 62
+            If pair = 97 Then ad = 97
+            If pair = 98 Then ad = 108
+            If pair = 99 Then ad = 99
 
             ' The string pair is added numerically, so "12" gives Chr(45). Codes above 127 come
             ' from the current ANSI code page, so the output depends on it.
-            StrOut = StrOut & Chr(acreg + 33 + ad)
+            StrOut = StrOut & Chr(pair + 33 + ad)
 
         Next
 
@@ -124,23 +124,23 @@ Public Class cStrNet2de5Int
         Dim endchar As String
         startchar = Chr(203) 'NOT CODE C
         endchar = Chr(201)   'NOT CODE C
-        Dim acreg As String
+        Dim pair As String
 
         For n = 1 To Len(StrTempOut) Step 2
-            acreg = Mid(StrTempOut, n, 2)
+            pair = Mid(StrTempOut, n, 2)
 
             Dim ad As Integer
             ad = 0
 
-            If acreg = 1 Then ad = 159
-            If acreg = 94 Then ad = 107
-            If acreg = 95 Then ad = 98
-            If acreg = 96 Then ad = 62
-            If acreg = 97 Then ad = 97
-            If acreg = 98 Then ad = 108
-            If acreg = 99 Then ad = 99
+            If pair = 1 Then ad = 159
+            If pair = 94 Then ad = 107
+            If pair = 95 Then ad = 98
+            If pair = 96 Then ad = 62
+            If pair = 97 Then ad = 97
+            If pair = 98 Then ad = 108
+            If pair = 99 Then ad = 99
 
-            StrOut = StrOut & Chr(acreg + 33 + ad)
+            StrOut = StrOut & Chr(pair + 33 + ad)
 
         Next
 
@@ -201,23 +201,23 @@ Public Class cStrNet2de5Int
         Dim endchar As String
         startchar = Chr(203) 'NOT CODE C
         endchar = Chr(201)   'NOT CODE C
-        Dim acreg As String
+        Dim pair As String
 
         For n = 1 To Len(StrTempOut) Step 2
-            acreg = Mid(StrTempOut, n, 2)
+            pair = Mid(StrTempOut, n, 2)
 
             Dim ad As Integer
             ad = 0
 
-            If acreg = 1 Then ad = 159
-            If acreg = 94 Then ad = 107
-            If acreg = 95 Then ad = 98
-            If acreg = 96 Then ad = 62
-            If acreg = 97 Then ad = 97
-            If acreg = 98 Then ad = 108
-            If acreg = 99 Then ad = 99
+            If pair = 1 Then ad = 159
+            If pair = 94 Then ad = 107
+            If pair = 95 Then ad = 98
+            If pair = 96 Then ad = 62
+            If pair = 97 Then ad = 97
+            If pair = 98 Then ad = 108
+            If pair = 99 Then ad = 99
 
-            StrOut = StrOut & Chr(acreg + 33 + ad)
+            StrOut = StrOut & Chr(pair + 33 + ad)
 
         Next
 
@@ -276,23 +276,23 @@ Public Class cStrNet2de5Int
         Dim endchar As String
         startchar = Chr(203) 'NOT CODE C
         endchar = Chr(201)   'NOT CODE C
-        Dim acreg As String
+        Dim pair As String
 
         For n = 1 To Len(StrTempOut) Step 2
-            acreg = Mid(StrTempOut, n, 2)
+            pair = Mid(StrTempOut, n, 2)
 
             Dim ad As Integer
             ad = 0
 
-            If acreg = 1 Then ad = 159
-            If acreg = 94 Then ad = 107
-            If acreg = 95 Then ad = 98
-            If acreg = 96 Then ad = 62
-            If acreg = 97 Then ad = 97
-            If acreg = 98 Then ad = 108
-            If acreg = 99 Then ad = 99
+            If pair = 1 Then ad = 159
+            If pair = 94 Then ad = 107
+            If pair = 95 Then ad = 98
+            If pair = 96 Then ad = 62
+            If pair = 97 Then ad = 97
+            If pair = 98 Then ad = 108
+            If pair = 99 Then ad = 99
 
-            StrOut = StrOut & Chr(acreg + 33 + ad)
+            StrOut = StrOut & Chr(pair + 33 + ad)
 
         Next
 
